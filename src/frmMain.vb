@@ -290,10 +290,10 @@ Public Class frmMain
     End Sub
     Private Sub executeAfter(ByVal strPath As String)
 
-        ' An external program is started only for a real saved file. Both paths are quoted so
-        ' spaces in them survive.
+        ' An external program is started only for a real saved file. Process.Start takes the
+        ' program's path as it is, spaces and all; the saved file's path is quoted as its argument.
         If Not NotSaveFlag And AppNo > 0 And AppPath.Length > 0 Then
-            Process.Start("""" & AppPath & """", """" & strPath & """")
+            Process.Start(AppPath, """" & strPath & """")
         End If
 
         ' Either shows the form again after capture or closes it when one-shot mode is on.
