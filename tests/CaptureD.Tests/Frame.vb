@@ -11,15 +11,27 @@ Module Frame
     Public Folder As String
     Private Failure As Exception
 
-    ''' <summary>Runs a test on an STA thread of its own, the kind the program's UI runs on.</summary>
+    ''' <summary>
+    ''' Runs a test on an STA thread of its own, the kind the program's UI runs on. A modal dialog
+    ''' that no test closes is closed after 15 seconds and fails the test.
+    ''' </summary>
     Sub OnUi(ByVal body As Action)
         Failure = Nothing
         Dim t As New Threading.Thread(Sub()
+                                          Dim watchdog As New Timer With {.Interval = 15000}
+                                          AddHandler watchdog.Tick, Sub()
+                                                                        If Failure Is Nothing Then Failure = New TimeoutException("a dialog stayed open")
+                                                                        For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Modal).ToList()
+                                                                            f.Close()
+                                                                        Next
+                                                                    End Sub
+                                          watchdog.Start()
                                           Try
                                               body()
                                           Catch ex As Exception
                                               If Failure Is Nothing Then Failure = ex
                                           End Try
+                                          watchdog.Dispose()
                                           For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                                               f.Dispose()
                                           Next
