@@ -20,9 +20,9 @@ Module modCommon
     Public SizeFlag As Boolean
     Public ShutterSound As Boolean
 
-    Public SavePath As String = String.Empty
-    Public SaveFileHeader As String = String.Empty
-    Public AppPath As String = String.Empty
+    Public SavePath As String
+    Public SaveFileHeader As String
+    Public AppPath As String
 
     Public SaveFilePattern As Integer
     Public SaveFileStamp As Integer
