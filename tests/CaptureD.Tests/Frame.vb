@@ -98,6 +98,16 @@ Module Frame
         t.Start()
     End Sub
 
+    ''' <summary>An executable, in a folder whose name holds a space, that writes its arguments out.</summary>
+    Function WriteApp() As String
+        Dim dir = Path.Combine(Path.GetTempPath(), "CaptureD.Tests", Guid.NewGuid.ToString("N") & " app")
+        Directory.CreateDirectory(dir)
+        Dim app = Path.Combine(dir, "open.sh")
+        File.WriteAllText(app, "#!/bin/sh" & vbLf & "echo ""$# $1"" > ""$0.out""" & vbLf)
+        Process.Start("chmod", "+x """ & app & """").WaitForExit()
+        Return app
+    End Function
+
     Function WaitFor(ByVal condition As Func(Of Boolean)) As Boolean
         Dim until = Date.Now.AddSeconds(5)
         Do Until condition() OrElse Date.Now > until

@@ -1,5 +1,3 @@
-Imports System.Drawing.Imaging
-
 ''' <summary>One test for each job of shared/JOBS.md, from the frame window the start builds.</summary>
 Public Class JobTests
 
@@ -97,16 +95,6 @@ Public Class JobTests
                  Assert.Equal("1 " & saved, File.ReadAllText(app & ".out").Trim())
              End Sub)
     End Sub
-
-    ''' <summary>An executable, in a folder whose name holds a space, that writes its arguments out.</summary>
-    Friend Shared Function WriteApp() As String
-        Dim dir = Path.Combine(Path.GetTempPath(), "CaptureD.Tests", Guid.NewGuid.ToString("N") & " app")
-        Directory.CreateDirectory(dir)
-        Dim app = Path.Combine(dir, "open.sh")
-        File.WriteAllText(app, "#!/bin/sh" & vbLf & "echo ""$# $1"" > ""$0.out""" & vbLf)
-        Process.Start("chmod", "+x """ & app & """").WaitForExit()
-        Return app
-    End Function
 
     <Fact>
     Public Sub OneShotClosesAfterTheCapture()

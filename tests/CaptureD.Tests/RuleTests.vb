@@ -1,5 +1,3 @@
-Imports System.Text.RegularExpressions
-
 ''' <summary>The rules, branches and error paths that the jobs rest on.</summary>
 Public Class RuleTests
 
@@ -65,7 +63,7 @@ Public Class RuleTests
     <Fact>
     Public Sub ApplicationIsNotStartedWithoutASavedFile()
         OnUi(Sub()
-                 Dim app = JobTests.WriteApp()
+                 Dim app = WriteApp()
                  Dim f = Start("Operation/AppNo", "1", "Operation/AppPath", app, "Operation/ClipboardFlag", "True", "Operation/NotSaveFlag", "True")
                  f.tmnPhotoFence.PerformClick()
                  NotSaveFlag = False
