@@ -183,6 +183,7 @@ Public Class frmMain
         End If
 
         g.CopyFromScreen(rc.X, rc.Y, 0, 0, rc.Size)
+        g.Dispose()
 
         ' The clipboard copy happens before any saving, so it still takes place when saving is
         ' turned off.
@@ -211,7 +212,7 @@ Public Class frmMain
         Dim encoderParameters As New System.Drawing.Imaging.EncoderParameters(1)
 
         ' "NotSave" is non-empty so the caller still runs executeAfter; an empty return means the
-        ' save failed and executeAfter is skipped.
+        ' save failed: executeAfter is skipped and the caller shows the frame again.
         If NotSaveFlag Then
             Return "NotSave"
         Else
@@ -268,9 +269,12 @@ Public Class frmMain
             strPath = ImageDesktopSaveFile(image)
             If strPath.Length > 0 Then
                 executeAfter(strPath)
+            Else
+                Me.Visible = True
             End If
         Catch ex As Exception
             MessageBox.Show("撮影時にエラーが発生しました。" + vbCrLf + "作成者にお問い合わせください。" + vbCrLf + ex.Message, "エラー発生", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Me.Visible = True
         End Try
 
     End Sub
@@ -285,6 +289,8 @@ Public Class frmMain
         strPath = ImageDesktopSaveFile(image)
         If strPath.Length > 0 Then
             executeAfter(strPath)
+        Else
+            Me.Visible = True
         End If
 
     End Sub

@@ -187,7 +187,10 @@ Public Class frmSetting
         End If
 
         Dim selectedIcon As Icon = Icon.ExtractAssociatedIcon(txtAppPath.Text)
+        Dim oldImage As Image = picIcon.Image
         picIcon.Image = selectedIcon.ToBitmap
+        selectedIcon.Dispose()
+        If oldImage IsNot Nothing Then oldImage.Dispose()
     End Sub
 
     Private Sub txtAppPath_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAppPath.LostFocus

@@ -75,7 +75,7 @@ Public Class RuleTests
     End Sub
 
     <Fact>
-    Public Sub SaveErrorIsReported()
+    Public Sub SaveErrorIsReportedAndTheFrameShown()
         OnUi(Sub()
                  Dim f = Start()
                  Directory.Delete(Folder)
@@ -86,6 +86,10 @@ Public Class RuleTests
                                             End Sub)
                  f.tmnPhotoFence.PerformClick()
                  Assert.Equal("エラー発生", caption)
+                 Assert.True(f.Visible)
+                 WhenOpen("MessageBoxForm", Sub(box) box.Close())
+                 f.tmnPhotoDesktop.PerformClick()
+                 Assert.True(f.Visible)
              End Sub)
     End Sub
 
