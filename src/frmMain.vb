@@ -11,7 +11,6 @@ Public Class frmMain
         Dim iRtn As Integer = 0
         Dim iX As Integer = 0
         Dim iY As Integer = 0
-        Dim strFName As String = String.Empty
 
         ' The index order of CanFormat is what Settings.xml stores, so reordering it changes which
         ' format saved files use.
@@ -197,11 +196,7 @@ Public Class frmMain
 
     Private Function getCaptureD() As Image
 
-        Dim bounds As Rectangle
-
-        bounds = getDisplaySize()
-
-        getCaptureD = getCaptureD(bounds)
+        getCaptureD = getCaptureD(getDisplaySize())
 
     End Function
     Private Function ImageDesktopSaveFile(ByVal image As Image) As String
@@ -449,9 +444,6 @@ Public Class frmMain
         Dim blnExistFile As Boolean = False
         Dim intBackup As Integer = 0
 
-        blnExistFile = False
-        intBackup = 0
-
         ' Stamp 0 is the date, 1 is the time, and any other value is both.
         Select Case SaveFileStamp
 
@@ -512,8 +504,7 @@ Public Class frmMain
 
         Loop
 
-        strFileName = strSaveFileName
-        getFileName = strFileName
+        getFileName = strSaveFileName
 
     End Function
 
@@ -589,7 +580,7 @@ Public Class frmMain
 
         ' TimerLimit is in seconds; 3 gives 3000 ms. The UI thread is blocked for the whole wait,
         ' so the form does not respond until the capture.
-        Dim intSleep As Integer = CInt(TimerLimit * 1000)
+        Dim intSleep As Integer = TimerLimit * 1000
 
         MessageBox.Show(TimerLimit & "秒後にウィンドウの範囲にある状態を撮影します")
 
