@@ -199,7 +199,7 @@ Public Class frmMain
         getCaptureD = getCaptureD(getDisplaySize())
 
     End Function
-    Private Function ImageDesktopSaveFile(ByVal image As Image) As String
+    Private Function ImageSaveFile(ByVal image As Image) As String
 
         Dim strFileName As String = String.Empty
         Dim encoder As System.Drawing.Imaging.ImageCodecInfo = Nothing
@@ -236,10 +236,10 @@ Public Class frmMain
                 encoderParameters.Param(0) = encoderParameter
                 image.Save(strFileName, encoder, encoderParameters)
             End If
-            ImageDesktopSaveFile = strFileName
+            ImageSaveFile = strFileName
         Catch ex As Exception
             MessageBox.Show("画像保存時にエラーが発生しました。" + vbCrLf + "作成者にお問い合わせください。" + vbCrLf + ex.Message, "エラー発生", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-            ImageDesktopSaveFile = String.Empty
+            ImageSaveFile = String.Empty
         End Try
 
     End Function
@@ -261,7 +261,7 @@ Public Class frmMain
             rc = New Rectangle(Me.Location.X, Me.Location.Y, Me.Size.Width, Me.Size.Height)
             Me.Visible = False
             image = getCaptureD(rc)
-            strPath = ImageDesktopSaveFile(image)
+            strPath = ImageSaveFile(image)
             If strPath.Length > 0 Then
                 executeAfter(strPath)
             Else
@@ -281,7 +281,7 @@ Public Class frmMain
 
         Me.Visible = False
         image = getCaptureD()
-        strPath = ImageDesktopSaveFile(image)
+        strPath = ImageSaveFile(image)
         If strPath.Length > 0 Then
             executeAfter(strPath)
         Else
