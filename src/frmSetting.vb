@@ -80,8 +80,7 @@ Public Class frmSetting
     End Sub
 
     Private Sub btnSelectDir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectDir.Click
-        Dim res As DialogResult = FBD1.ShowDialog
-        If res = Windows.Forms.DialogResult.OK Then
+        If FBD1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             txtSavePath.Text = FBD1.SelectedPath
         End If
     End Sub
