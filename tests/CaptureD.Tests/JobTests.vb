@@ -1,4 +1,4 @@
-''' <summary>One test for each job of shared/JOBS.md, from the frame window the start builds.</summary>
+''' <summary>One test for each job of the program, from the frame window the start builds.</summary>
 Public Class JobTests
 
     <Fact>
